@@ -1,6 +1,6 @@
 ' 代替: 帳票エンジン DataDynamics.ActiveReports の簡易な代替（描画エンジン本体ではない）。
 ' 埋込みレイアウトからセクションとコントロールを作り、Run で各セクションを
-' 表示中コントロールの文字列（左から順、タブ区切り）１行として Document に出す。
+' 表示中コントロールの文字列（上の行から、左から順、タブ区切り）１行として Document に出す。
 Imports System.Xml
 
 Namespace DataDynamics.ActiveReports
@@ -17,6 +17,7 @@ Namespace DataDynamics.ActiveReports
         Public Text As String = ""
         Public Visible As Boolean = True
         Public Left As Single
+        Friend Top As Single
     End Class
 
     Public Class Label
@@ -120,6 +121,7 @@ Namespace DataDynamics.ActiveReports
                     ctlNew.Text = xmlCtl.GetAttribute("Text")
                     ctlNew.Visible = xmlCtl.GetAttribute("Visible") <> "0"
                     ctlNew.Left = Val(xmlCtl.GetAttribute("Left"))
+                    ctlNew.Top = Val(xmlCtl.GetAttribute("Top"))
                     secNew.Controls.Add(ctlNew)
                 Next
                 Sections.Add(secNew.Name, secNew)
@@ -178,7 +180,7 @@ Namespace DataDynamics.ActiveReports
                             lstText.Add(ctlText)
                         End If
                     Next
-                    Document.Lines.Add(String.Join(vbTab, lstText.OrderBy(Function(c) c.Left).Select(Function(c) c.Text)))
+                    Document.Lines.Add(String.Join(vbTab, lstText.OrderBy(Function(c) c.Top).ThenBy(Function(c) c.Left).Select(Function(c) c.Text)))
                 End If
             Next
         End Sub
