@@ -198,6 +198,11 @@ Namespace DataDynamics.ActiveReports
             Me.Font = New Font(FontFamily.GenericMonospace, 10)
         End Sub
 
+        Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
+            MyBase.OnGotFocus(e)
+            Me.Select(0, 0)
+        End Sub
+
         Public WriteOnly Property Document As Document
             Set(ByVal value As Document)
                 Me.Text = String.Join(vbCrLf, value.Lines)

@@ -9,9 +9,9 @@ Namespace cntFkeyPanel
         Private mpgbBar As New ProgressBar
 
         Public Sub New()
+            Me.Height = mpgbBar.Height
             mpgbBar.Dock = DockStyle.Fill
             Me.Controls.Add(mpgbBar)
-            Me.Height = mpgbBar.Height
         End Sub
 
         '進捗バーの再表示

@@ -48,7 +48,7 @@ Public Class ReportTests
         Assert.Contains("|仕入明細（商品別）|", strHeader)
         Assert.Contains("|処理日付|2026/12/01|～|2026/12/31|", strHeader)
         Assert.Contains("|店舗|1|～|1|", strHeader)
-        Assert.Contains("|JAN|0|～|9999999999999|", strHeader)
+        Assert.Contains("|ＪＡＮ|0|～|9999999999999|", strHeader)
         Assert.Contains("|店舗|店舗名|処理日付|伝票日付|区分|伝票番号|行|仕入先|仕入先名|個数|下代単価|下代金額|", strHeader)
         Assert.Equal({"■", "4901234567894", "緑茶", "部門", "5", "飲料", "メーカー", "7", "日本茶園"}, lstLines(1))
         Assert.Equal({"1", "本店", "2026/12/05", "2026/12/04", "仕入", "1", "1", "10", "山田商事", "12", "80.50", "966", "120", "1,440", "42"}, lstLines(2))

@@ -18,7 +18,10 @@ Public Class StartTests
         subSettings_Write("Xml担当者", "42", "Xml担当Level", "3")
         Dim cnnMain As Npgsql.NpgsqlConnection = Nothing
 
-        Dim objResult = fncMain_Run(Sub(frm) cnnMain = gobjCommDB.mcnnMate)
+        Dim objResult = fncMain_Run(Sub(frm)
+                                        cnnMain = gobjCommDB.mcnnMate
+                                        CType(frm.Controls("btn終了"), Button).PerformClick()
+                                    End Sub)
 
         Assert.True(objResult.FormOpened)
         Assert.Contains("MT0313", objResult.FormText)

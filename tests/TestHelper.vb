@@ -16,6 +16,7 @@ Module TestHelper
         Public Messages As New List(Of String)
         Public FormOpened As Boolean
         Public FormText As String
+        Public Previews As New List(Of String)
     End Class
 
     ' 出荷時の設定ファイルを実行ファイルの横に置く（項目の上書き可）
@@ -58,6 +59,9 @@ Module TestHelper
                                     exWork = ex
                                 End Try
                                 frmOpen.Close()
+                            ElseIf frmOpen.Controls.Count > 0 AndAlso TypeOf frmOpen.Controls(0) Is DataDynamics.ActiveReports.Viewer Then
+                                objResult.Previews.Add(frmOpen.Controls(0).Text)
+                                frmOpen.Close()
                             End If
                         Next
                     End Sub
@@ -77,32 +81,13 @@ Module TestHelper
         Return objResult
     End Function
 
-    ' 帳票の前準備: 名称表、検索項目、見出し、期間と店舗・JAN の範囲、SIIREMEI の行
+    ' 帳票の前準備（名称表・項目・見出しは主画面が設定済み）: 処理日付・店舗・JAN の範囲、SIIREMEI の行
     Public Sub subReport_Prepare(ByVal lngFrom As Long, ByVal lngTo As Long)
-        gdtbTenpo = gobjTenpo.fnc名称表_get(gintIni会社)
-        gdtbSiire = gobjSiire.fnc名称表_get(gintIni会社)
-        gdtbBumon = gobjBumon.fnc名称表_get(gintIni会社)
-        gdtbMaker = gobjMaker.fnc名称表_get(gintIni会社)
-        Dim strName() As String = {"処理日付", "店舗", "JAN"}
         Dim lngRange(,) As Long = {{lngFrom, lngTo}, {1, 1}, {0, 9999999999999}}
-        For intI As Integer = 1 To 6
-            gudt項目Data(intI).mintIndex = intI
-            gudt項目Data(intI).mintKey = intI - (1 - intI Mod 2)
-            gudt項目Data(intI).mstrName = strName((intI - 1) \ 2)
-            gudt項目Data(intI).mintFlag = 1
-            gudt項目Data(intI).mintToTxtFlag = 1
-            gPara基本(intI).lngFrom = lngRange((intI - 1) \ 2, 0)
-            gPara基本(intI).lngTo = lngRange((intI - 1) \ 2, 1)
+        For intI As Integer = 0 To 2
+            gPara基本(intI * 2 + 1).lngFrom = lngRange(intI, 0)
+            gPara基本(intI * 2 + 1).lngTo = lngRange(intI, 1)
         Next
-        With gudt帳票ヘッダー項目Data(1)
-            .mstrHeaderNm1 = "JAN" : .mstrHeaderNm2 = "商品名" : .mstrHeaderNm3 = "部門" : .mstrHeaderNm4 = "部門名"
-            .mstrHeaderNm5 = "メーカー" : .mstrHeaderNm6 = "メーカー名" : .mstrHeaderNm7 = "店舗" : .mstrHeaderNm8 = "店舗名"
-            .mstrHeaderNm9 = "処理日付" : .mstrHeaderNm10 = "伝票日付" : .mstrHeaderNm11 = "区分" : .mstrHeaderNm12 = "伝票番号"
-            .mstrHeaderNm13 = "行" : .mstrHeaderNm14 = "仕入先" : .mstrHeaderNm15 = "仕入先名" : .mstrHeaderNm16 = "調合位置"
-            .mstrHeaderNm17 = "個数" : .mstrHeaderNm18 = "下代単価" : .mstrHeaderNm19 = "下代金額" : .mstrHeaderNm20 = "上代単価"
-            .mstrHeaderNm21 = "上代金額" : .mstrHeaderNm22 = "担当者"
-        End With
-        gHeaderTitle = "仕入明細（商品別）"
         gDBTableM = New DataTable
         Using adp As New NpgsqlDataAdapter("SELECT * FROM SIIREMEI ORDER BY JAN, TENPO, S_DATE, DENP, GYO", gobjCommDB.mcnnMate)
             adp.Fill(gDBTableM)
