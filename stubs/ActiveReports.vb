@@ -132,6 +132,7 @@ Namespace DataDynamics.ActiveReports
         Public Sub Run()
             Dim blnFirst As Boolean = True
             Dim objGroup As Object = Nothing
+            Dim secGroup As Section = Sections.Values.FirstOrDefault(Function(s) TypeOf s Is GroupHeader)
             Document = New Document
             RaiseEvent DataInitialize(Me, EventArgs.Empty)
             Call sub印字処理(GetType(PageHeader))
@@ -141,15 +142,13 @@ Namespace DataDynamics.ActiveReports
                 If eArgs.EOF Then
                     Exit Do
                 End If
-                For Each secGroup As Section In Sections.Values
-                    If TypeOf secGroup Is GroupHeader AndAlso (blnFirst OrElse Not Equals(Fields(secGroup.DataField).Value, objGroup)) Then
-                        If Not blnFirst Then
-                            Call sub印字処理(GetType(GroupFooter))
-                        End If
-                        objGroup = Fields(secGroup.DataField).Value
-                        Call sub印字処理(GetType(GroupHeader))
+                If secGroup IsNot Nothing AndAlso (blnFirst OrElse Not Equals(Fields(secGroup.DataField).Value, objGroup)) Then
+                    If Not blnFirst Then
+                        Call sub印字処理(GetType(GroupFooter))
                     End If
-                Next
+                    objGroup = Fields(secGroup.DataField).Value
+                    Call sub印字処理(GetType(GroupHeader))
+                End If
                 Call sub印字処理(GetType(Detail))
                 blnFirst = False
             Loop
