@@ -10,6 +10,7 @@ Imports Npgsql
 Module TestHelper
     Public ReadOnly gstrSettingsShipped As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "初期設定.xml")
     Public ReadOnly gstrSettingsRun As String = Path.Combine(Application.StartupPath, "初期設定.xml")
+    Private ReadOnly mstrConnect As String = fncSettings_get("Xmlオラクル", gstrSettingsShipped)
 
     ' main の実行結果
     Public Class MainResult
@@ -29,9 +30,9 @@ Module TestHelper
         xmlDoc.Save(gstrSettingsRun)
     End Sub
 
-    Public Function fncSettings_get(ByVal strName As String) As String
+    Public Function fncSettings_get(ByVal strName As String, Optional ByVal strFile As String = Nothing) As String
         Dim xmlDoc As New XmlDocument
-        xmlDoc.Load(gstrSettingsRun)
+        xmlDoc.Load(If(strFile, gstrSettingsRun))
         Return xmlDoc.DocumentElement(strName).InnerText
     End Function
 
@@ -96,9 +97,7 @@ Module TestHelper
 
     ' テストＤＢへの SQL 実行（値はパラメータ @p0, @p1, ...）
     Public Sub subSQL(ByVal strSQL As String, ParamArray objValues() As Object)
-        Dim xmlDoc As New XmlDocument
-        xmlDoc.Load(gstrSettingsShipped)
-        Using cnn As New NpgsqlConnection(xmlDoc.DocumentElement("Xmlオラクル").InnerText)
+        Using cnn As New NpgsqlConnection(mstrConnect)
             cnn.Open()
             Using cmd As New NpgsqlCommand(strSQL, cnn)
                 For intI As Integer = 0 To objValues.Length - 1
