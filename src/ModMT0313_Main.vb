@@ -538,6 +538,7 @@ Module ModMT0313_Main
         frmForm = New mFrmMT0313()
         ' ShowDialog blocks until the main form closes. Everything after it is shutdown.
         Call frmForm.ShowDialog()
+        frmForm.Dispose()
         frmForm = Nothing
 
         ' The operator number is written as five digits with leading zeros, so 42 becomes "00042".

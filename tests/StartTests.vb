@@ -17,9 +17,11 @@ Public Class StartTests
         subSQL("INSERT INTO SNAME VALUES (1, 999, 28, 1), (1, 999, 40, 1)")
         subSettings_Write("Xml担当者", "42", "Xml担当Level", "3")
         Dim cnnMain As Npgsql.NpgsqlConnection = Nothing
+        Dim frmMain As Form = Nothing
 
         Dim objResult = fncMain_Run(Sub(frm)
                                         cnnMain = gobjCommDB.mcnnMate
+                                        frmMain = frm
                                         CType(frm.Controls("btn終了"), Button).PerformClick()
                                     End Sub)
 
@@ -31,6 +33,8 @@ Public Class StartTests
         Assert.Equal("00042", fncSettings_get("Xml担当者"))
         Assert.Equal("3", fncSettings_get("Xml担当Level"))
         Assert.Equal(ConnectionState.Closed, cnnMain.State)
+        ' 主画面は閉じた後に破棄される（終了時のファイナライザ例外を防ぐ）
+        Assert.True(frmMain.IsDisposed)
     End Sub
 
     <Fact>
