@@ -213,10 +213,7 @@ Public Class RptMT0313_Out
         gcntFP.mcntFPintPbar(0) = mintDitailMax
     End Sub
 
-    Private Sub RptMT0313_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
-
-        Dim intCol As Integer = gDBTableM.Columns.Count
-        Dim intJ As Integer = 0
+    Private Sub RptMT0313_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
 
         If mintI > mintDitailMax - 1 Then
             eArgs.EOF = True
